@@ -117,7 +117,7 @@ Public Class clsIniFile
     Private Declare Function WritePrivateProfileString Lib "KERNEL32.DLL" _
          Alias "WritePrivateProfileStringA" (ByVal lpAppName As String, _
          ByVal lpKeyName As String, _
-         ByVal lpString As String, _
+         <MarshalAs(UnmanagedType.LPStr)> ByVal lpString As String, _
          ByVal lpFileName As String) As Integer
     ''' <summary>
     ''' Fixed Japanese culture for the upper-casing in ReadBoolean, so the result does not depend on
