@@ -125,8 +125,6 @@ static void ini_find(IniFile *ini, const char *section, const char *key,
 
 static int copy_out(const char *text, char *out, int size)
 {
-    if (size <= 0)
-        return 0;
     int n = strlen(text);
     if (n > size - 1)
         n = size - 1;
@@ -171,7 +169,7 @@ int GetPrivateProfileSectionA(const char *section, char *out, int size, const ch
     int header, entry, last, n = 0;
     ini_load(path, &ini);
     ini_find(&ini, section, NULL, &header, &entry, &last);
-    for (int i = header + 1; header >= 0 && i <= last; i++) {
+    for (int i = header + 1; i <= last; i++) {
         char *buffer = malloc(strlen(ini.lines[i]) + 1), *k, *v;
         if (split_entry(ini.lines[i], buffer, &k, &v)) {
             int need = strlen(k) + 1 + strlen(v) + 1;
@@ -183,9 +181,8 @@ int GetPrivateProfileSectionA(const char *section, char *out, int size, const ch
         }
         free(buffer);
     }
-    if (size > 0)
-        out[n < size ? n : size - 1] = '\0';
-    if (size > 1 && n == 0)
+    out[n] = '\0';
+    if (n == 0)
         out[1] = '\0';
     ini_free(&ini);
     free(path);
