@@ -92,10 +92,13 @@ Public Class clsIniFile
     Public Const C_KEY_CCMADJUSTMENT_ADJUSTMENT2 As String = "ADJUSTMENT2"
     Public Const C_DEF_CCMADJUSTMENT_ADJUSTMENT2 As Double = 50.0
     ''' <summary>
-    ''' Buffer length in characters. ReadString returns at most 254 characters of a value, and
-    ''' ReadSection only the part of a section that fits in 255 characters.
+    ''' Buffer length in characters. ReadString returns at most 254 characters of a value.
     ''' </summary>
     Private Const C_BUF_SIZE As Long = 255
+    ''' <summary>
+    ''' ReadSection's buffer length in characters, the most a section of a profile file may hold.
+    ''' </summary>
+    Private Const C_SECTION_BUF_SIZE As Long = 32767
 
     ''' <summary>
     ''' The ANSI entry points pass strings in the system code page, so characters outside it cannot
@@ -322,8 +325,8 @@ Public Class clsIniFile
 
         ' The API writes "key=value" entries each ending in a null, with an extra null after the
         ' last.
-        strBuffer = New String(CChar(vbNullChar), C_BUF_SIZE)
-        lngBuffer = C_BUF_SIZE
+        strBuffer = New String(CChar(vbNullChar), C_SECTION_BUF_SIZE)
+        lngBuffer = C_SECTION_BUF_SIZE
 
         strINIFile = GetIniName()
 
@@ -337,12 +340,12 @@ Public Class clsIniFile
 
             For Each s As String In strList
                 ' The first element without "=" is the empty one after the last entry, which ends
-                ' the loop. From "a=b=c" only "b" is stored, and a repeated key keeps its last
+                ' the loop. From "a=b=c" key "a" gets "b=c", and a repeated key keeps its last
                 ' value.
                 If s.Split(CChar("=")).Length = 1 Then
                     Exit For
                 End If
-                tblRet(s.Split(CChar("="))(0)) = s.Split(CChar("="))(1)
+                tblRet(s.Split(CChar("="))(0)) = s.Split(New Char() {CChar("=")}, 2)(1)
             Next
 
         Else
@@ -375,8 +378,10 @@ Public Class clsIniFile
 
         strINIFile = GetIniName()
 
-        ' Creates the section or key when absent.
-        WritePrivateProfileString(Section, Key, strBuffer, strINIFile)
+        ' Creates the section or key when absent. 0 means the file could not be written.
+        If WritePrivateProfileString(Section, Key, strBuffer, strINIFile) = 0 Then
+            Throw New System.IO.IOException("設定ファイルに書き込めません: " & strINIFile)
+        End If
 
     End Sub
 
@@ -463,8 +468,10 @@ Public Class clsIniFile
 
         strINIFile = GetIniName()
         ' Passing Nothing as the value makes the API remove the key instead of writing an empty
-        ' value.
-        WritePrivateProfileString(Section, Key, Nothing, strINIFile)
+        ' value. 0 means the file could not be written.
+        If WritePrivateProfileString(Section, Key, Nothing, strINIFile) = 0 Then
+            Throw New System.IO.IOException("設定ファイルに書き込めません: " & strINIFile)
+        End If
 
     End Sub
 

@@ -65,7 +65,7 @@ Public Class clsResouceData
         If mDataTable Is Nothing Then Exit Sub
         ' Doubling quotes lets a code containing an apostrophe be used in the filter.
         Dim drNew() As DataRow = mDataTable.Select("Code = '" & Replace(strCode, "'", "''") & "'")
-        If drNew.Length > 0 Then
+        If drNew.Length = 0 Then
             Dim dr As DataRow = mDataTable.NewRow
             dr("Code") = strCode
             dr("Name") = strName

@@ -57,6 +57,20 @@ Public Class SettingsTest
         Assert.Equal("COM3", table("PORT_NO"))
         Assert.Equal("9600", table("SPEED"))
         Assert.Null(clsIniFile.ReadSection("QR_COMM"))
+
+        Dim folder As String = "D:\" & New String("x"c, 200)
+        clsIniFile.WriteString("USER_DATA", "IMPORT_FOLDER_PATH", folder & "\in")
+        clsIniFile.WriteString("USER_DATA", "EXPORT_FOLDER_PATH", folder & "\out")
+        table = clsIniFile.ReadSection("USER_DATA")
+        Assert.Equal(folder & "\in", table("IMPORT_FOLDER_PATH"))
+        Assert.Equal(folder & "\out", table("EXPORT_FOLDER_PATH"))
+    End Sub
+
+    <Fact>
+    Public Sub WriteStringThrowsWhenFileCannotBeWritten()
+        Directory.CreateDirectory(C_INI_FILE)
+
+        Assert.Throws(Of IOException)(Sub() clsIniFile.WriteString("DATABASE", "USERDATALASTUPDATE", "2022-07-07"))
     End Sub
 
     <Fact>

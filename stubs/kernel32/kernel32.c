@@ -38,13 +38,14 @@ static char *trim(char *s)
     return s;
 }
 
-/* Reads the file into lines; a missing file gives no lines. */
+/* Reads the file into lines; a missing file, or a folder, gives no lines. */
 static void ini_load(const char *path, IniFile *ini)
 {
     ini->text = NULL;
     ini->lines = NULL;
     ini->count = 0;
-    FILE *f = fopen(path, "rb");
+    struct stat st;
+    FILE *f = stat(path, &st) == 0 && S_ISREG(st.st_mode) ? fopen(path, "rb") : NULL;
     if (!f)
         return;
     fseek(f, 0, SEEK_END);
