@@ -113,7 +113,7 @@ Public Class clsIniFile
         ByVal lpFileName As String) As Integer
     Private Declare Function GetPrivateProfileSection Lib "KERNEL32.DLL" _
         Alias "GetPrivateProfileSectionA" (ByVal lpAppName As String, _
-        ByVal lpReturnegdstDataring As String, _
+        ByVal lpReturnedString As String, _
         ByVal nSize As Integer, _
         ByVal lpFileName As String) As Integer
 
