@@ -149,7 +149,7 @@ Public Class clsIniFile
         ByVal strDefault As String) As String
 
         Dim strBuffer As String
-        Dim strResult As String
+        Dim strPaddedDefault As String
         Dim lngBuffer As Integer
         Dim intRet As Integer
         Dim strINIFile As String
@@ -158,14 +158,14 @@ Public Class clsIniFile
         strBuffer = New String(CChar(vbNullChar), C_BUF_SIZE)
         ' The API reads the default only up to its first null, so the padding does not change the
         ' text it returns.
-        strResult = strDefault & New String(CChar(vbNullChar), 16)
+        strPaddedDefault = strDefault & New String(CChar(vbNullChar), 16)
         lngBuffer = C_BUF_SIZE
 
         strINIFile = GetIniName()
 
         ' The result is the number of characters copied. A key present with an empty value gives
         ' 0, so the default is returned, not an empty string.
-        intRet = GetPrivateProfileString(strSection, strKey, strResult, strBuffer, lngBuffer, strINIFile)
+        intRet = GetPrivateProfileString(strSection, strKey, strPaddedDefault, strBuffer, lngBuffer, strINIFile)
 
         If intRet > 0 AndAlso Len(strBuffer) > 0 Then
             ' Len(strBuffer) is always 255 here, so only intRet decides. Example: "COM3" followed

@@ -68,12 +68,12 @@ Public Class clsLang
         ' Same buffer rule as clsIniFile.ReadString: at most 254 characters come back, cut at the
         ' first null.
         Dim strBuffer As String = New String(CChar(vbNullChar), C_BUF_SIZE)
-        Dim strResult As String = strDefault & New String(CChar(vbNullChar), 16)
+        Dim strPaddedDefault As String = strDefault & New String(CChar(vbNullChar), 16)
         Dim intRet As Integer
 
         intRet = GetPrivateProfileString(strSection, _
                                          strKey, _
-                                         strResult, _
+                                         strPaddedDefault, _
                                          strBuffer, _
                                          C_BUF_SIZE, _
                                          strFileName)

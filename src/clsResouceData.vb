@@ -64,8 +64,8 @@ Public Class clsResouceData
     Public Sub SetData(ByVal lngIndex As Long, ByRef strCode As String, ByRef strName As String)
         If mDataTable Is Nothing Then Exit Sub
         ' Doubling quotes lets a code containing an apostrophe be used in the filter.
-        Dim drNew() As DataRow = mDataTable.Select("Code = '" & Replace(strCode, "'", "''") & "'")
-        If drNew.Length = 0 Then
+        Dim drFound() As DataRow = mDataTable.Select("Code = '" & Replace(strCode, "'", "''") & "'")
+        If drFound.Length = 0 Then
             Dim dr As DataRow = mDataTable.NewRow
             dr("Code") = strCode
             dr("Name") = strName
