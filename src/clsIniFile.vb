@@ -150,7 +150,6 @@ Public Class clsIniFile
 
         Dim strBuffer As String
         Dim strPaddedDefault As String
-        Dim lngBuffer As Integer
         Dim intRet As Integer
         Dim strINIFile As String
 
@@ -159,13 +158,12 @@ Public Class clsIniFile
         ' The API reads the default only up to its first null, so the padding does not change the
         ' text it returns.
         strPaddedDefault = strDefault & New String(CChar(vbNullChar), 16)
-        lngBuffer = C_BUF_SIZE
 
         strINIFile = GetIniName()
 
         ' The result is the number of characters copied. A key present with an empty value gives
         ' 0, so the default is returned, not an empty string.
-        intRet = GetPrivateProfileString(strSection, strKey, strPaddedDefault, strBuffer, lngBuffer, strINIFile)
+        intRet = GetPrivateProfileString(strSection, strKey, strPaddedDefault, strBuffer, C_BUF_SIZE, strINIFile)
 
         If intRet > 0 AndAlso Len(strBuffer) > 0 Then
             ' Len(strBuffer) is always 255 here, so only intRet decides. Example: "COM3" followed
@@ -317,7 +315,6 @@ Public Class clsIniFile
     Public Shared Function ReadSection(ByVal strSection As String) As Hashtable
 
         Dim strBuffer As String
-        Dim lngBuffer As Integer
         Dim intRet As Integer
         Dim strINIFile As String
 
@@ -326,11 +323,10 @@ Public Class clsIniFile
         ' The API writes "key=value" entries each ending in a null, with an extra null after the
         ' last.
         strBuffer = New String(CChar(vbNullChar), C_SECTION_BUF_SIZE)
-        lngBuffer = C_SECTION_BUF_SIZE
 
         strINIFile = GetIniName()
 
-        intRet = GetPrivateProfileSection(strSection, strBuffer, lngBuffer, strINIFile)
+        intRet = GetPrivateProfileSection(strSection, strBuffer, C_SECTION_BUF_SIZE, strINIFile)
 
         If intRet > 0 AndAlso Len(strBuffer) > 0 Then
 
@@ -371,15 +367,12 @@ Public Class clsIniFile
             ByVal Key As String, _
             ByVal Value As String)
 
-        Dim strBuffer As String
         Dim strINIFile As String
-
-        strBuffer = Value
 
         strINIFile = GetIniName()
 
         ' Creates the section or key when absent. 0 means the file could not be written.
-        If WritePrivateProfileString(Section, Key, strBuffer, strINIFile) = 0 Then
+        If WritePrivateProfileString(Section, Key, Value, strINIFile) = 0 Then
             Throw New System.IO.IOException("設定ファイルに書き込めません: " & strINIFile)
         End If
 
